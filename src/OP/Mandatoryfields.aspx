@@ -9,13 +9,22 @@
     <title>Mandatory field Updation</title>
     <link href="../css/EMRStyle.css" rel="stylesheet" type="text/css" />
      <link href="../css/EMRPatientRecord.css" rel="stylesheet" type="text/css" />
+     <script src="../node_modules/jquery/jquery.min.js" type="text/javascript"></script>
              <link href="../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css" rel="stylesheet" type="text/css" />
               <link href="../CSS/jquery-DT-pagination.css" rel="stylesheet" type="text/css" />
       
     
   <script type="text/javascript">
-
-
+      // Every message the server sends runs through ShowError.
+      function ShowError(title, message) {
+          alert(title + ': ' + message);
+      }
+      // Close has no server handler: a click closes the window instead of posting back. The
+      // handler sits on the document, so it still works after UpdatePanel1 is refreshed.
+      $(document).on('click', '#btclose', function () {
+          window.close();
+          return false;
+      });
 </script>
 
 </head>
@@ -29,6 +38,7 @@
                     Processing.. Please Wait...</div>
             </ProgressTemplate>
             </asp:UpdateProgress>
+            <div id="divMessage" style="display:none;"></div>
             <asp:UpdatePanel ID="UpdatePanel1" runat="server">
                 <ContentTemplate>
                    
@@ -39,6 +49,11 @@
         
      <asp:Repeater ID="rptpat" runat="server">
               <headertemplate>
+              <table style="width:100%;">
+               <tr class="TRHeaderRow">
+                 <td>Field</td>
+                 <td>Mandatory</td>
+               </tr>
               </headertemplate>
               <ItemTemplate>
                <tr  class="Selectedrow" > 
@@ -61,6 +76,7 @@
        </asp:Repeater>
   
                
+               <table>
                <tr  class="TRHeaderRow">
                   
                   <td >
