@@ -10,6 +10,7 @@ Namespace ASP
     <CompilerGlobalScope()>
     Public Class op_mandatoryfields_aspx
         Inherits Global.OP_Mandatoryfields
+        Implements Global.System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
