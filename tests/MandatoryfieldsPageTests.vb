@@ -106,7 +106,9 @@ Public Class MandatoryfieldsPageTests
     <Fact>
     Public Async Function GenerateAddsTheMissingMasterFieldsUnticked() As Task
         SetRows("T_GEN", "A|g2|Y")
-        Query("INSERT INTO FIELDMASTER (FM_MODULE, FM_SCREEN, FM_FIELD, FM_FIELDDESC) VALUES ('T_GEN', 'A', 'g1', 'Desc g1'), ('T_GEN', 'A', 'g2', 'Desc g2'), ('T_GEN', 'B', 'g3', 'Desc g3')")
+        For Each field In {"A|g1", "A|g2", "B|g3"}
+            Query("INSERT INTO FIELDMASTER (FM_MODULE, FM_SCREEN, FM_FIELD, FM_FIELDDESC) VALUES (@p0, @p1, @p2, @p3)", "T_GEN", field.Split("|"c)(0), field.Split("|"c)(1), "Desc " & field.Split("|"c)(1))
+        Next
         Dim client As New HttpClient()
         Dim html = Await SignInAndOpen(client, "U2", "T_GEN")
         html = Await PostBack(client, "T_GEN", html, "btngenerate")
