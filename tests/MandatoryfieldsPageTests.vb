@@ -107,7 +107,8 @@ Public Class MandatoryfieldsPageTests
     Public Async Function GenerateAddsTheMissingMasterFieldsUnticked() As Task
         SetRows("T_GEN", "A|g2|Y")
         For Each field In {"A|g1", "A|g2", "B|g3"}
-            Query("INSERT INTO FIELDMASTER (FM_MODULE, FM_SCREEN, FM_FIELD, FM_FIELDDESC) VALUES (@p0, @p1, @p2, @p3)", "T_GEN", field.Split("|"c)(0), field.Split("|"c)(1), "Desc " & field.Split("|"c)(1))
+            Dim parts = field.Split("|"c)
+            Query("INSERT INTO FIELDMASTER (FM_MODULE, FM_SCREEN, FM_FIELD, FM_FIELDDESC) VALUES (@p0, @p1, @p2, @p3)", "T_GEN", parts(0), parts(1), "Desc " & parts(1))
         Next
         Dim client As New HttpClient()
         Dim html = Await SignInAndOpen(client, "U2", "T_GEN")
