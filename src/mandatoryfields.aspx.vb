@@ -58,7 +58,6 @@ Partial Class OP_Mandatoryfields
             tbl.Columns.Add("HStyle")
             tbl.Columns.Add("display")
             Dim row As DataRow
-            Dim r As Integer = 1
             For i = 0 To distinctrecord.Rows.Count - 1
                 Dim j As Integer = 0
                 ' Scans every field once per screen, e.g. 5 screens over 200 fields is 1000
@@ -89,7 +88,6 @@ Partial Class OP_Mandatoryfields
                         row("HStyle") = ""
                         row("display") = ""
                         tbl.Rows.Add(row)
-                        r = r + 1
                     End If
                 Next
             Next
@@ -102,7 +100,6 @@ Partial Class OP_Mandatoryfields
     Private Function SaveMandatoryField() As Boolean
         Try
             Dim mfieldlist As New List(Of MandatoryfieldDTO)
-            Dim dt_field As New DataTable()
             Dim chkActive As CheckBox
             Dim hdnfield As String
             ' Every repeater item becomes one DTO, heading rows included, so the list matches the
@@ -128,8 +125,7 @@ Partial Class OP_Mandatoryfields
                 End If
                 mfieldlist.Add(mfieldlistarr)
             Next
-            Dim isSuccess = _registrationBLL.Updatemandatoryfields(mfieldlist)
-            Return isSuccess
+            Return _registrationBLL.Updatemandatoryfields(mfieldlist)
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _genFun.RunScript(Me, "ShowError('Error','Something went wrong');", False)
@@ -166,13 +162,9 @@ Partial Class OP_Mandatoryfields
     End Sub
     Private Function GenerateMandatoryField() As Boolean
         Try
-            Dim mandatoryfield As New MandatoryfieldDTO()
-            Dim dt_field As New GenerateMandatoryDto()
-            Dim lst_field As New List(Of GenerateMandatoryDto)
             ' Module code and user come from the request and session, the same sources Getdata and
             ' Save use.
-            Dim isSuccess = _registrationBLL.GenerateMandatory(Request("Module"), Session("UserCode"))
-            Return isSuccess
+            Return _registrationBLL.GenerateMandatory(Request("Module"), Session("UserCode"))
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _genFun.RunScript(Me, "ShowError('Error','Something went wrong');", False)
