@@ -105,25 +105,25 @@ Partial Class OP_Mandatoryfields
             ' Every repeater item becomes one DTO, heading rows included, so the list matches the
             ' rows on screen one-to-one.
             For i As Integer = 0 To rptpat.Items.Count - 1
-                Dim mfieldlistarr As New MandatoryfieldDTO()
+                Dim mfield As New MandatoryfieldDTO()
                 chkActive = rptpat.Items(i).FindControl("chkClose")
                 hdnfield = DirectCast(rptpat.Items(i).FindControl("hdnfield"), HtmlInputHidden).Value
                 Dim hdnscreen As String
                 Dim hdnmodule As String
                 hdnscreen = DirectCast(rptpat.Items(i).FindControl("hdnscreen"), HtmlInputHidden).Value
                 hdnmodule = DirectCast(rptpat.Items(i).FindControl("hdnmodule"), HtmlInputHidden).Value
-                mfieldlistarr.MDC_FIELD = hdnfield
-                mfieldlistarr.MDC_SCREEN = hdnscreen
-                mfieldlistarr.MDC_MODULE = hdnmodule
+                mfield.MDC_FIELD = hdnfield
+                mfield.MDC_SCREEN = hdnscreen
+                mfield.MDC_MODULE = hdnmodule
                 ' Each row records the signed-in user's code from session.
-                mfieldlistarr.US_CODE = Session("UserCode")
+                mfield.US_CODE = Session("UserCode")
                 ' A checked box saves "Y", anything else "N".
                 If chkActive.Checked = True Then
-                    mfieldlistarr.MDC_REQ = "Y"
+                    mfield.MDC_REQ = "Y"
                 Else
-                    mfieldlistarr.MDC_REQ = "N"
+                    mfield.MDC_REQ = "N"
                 End If
-                mfieldlist.Add(mfieldlistarr)
+                mfieldlist.Add(mfield)
             Next
             Return _registrationBLL.Updatemandatoryfields(mfieldlist)
         Catch ex As Exception
